@@ -36,7 +36,7 @@ Public Class SpaPDir
                     .Filter = "TXT Files (*.txt) |*.TXT"
                     .FilterIndex = 2
                     .RestoreDirectory = True
-                    .FileName = "SPA942PersonalDirerctory.txt"
+                    .FileName = "SPA942PersonalDirectory.txt"
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                         FilePath = .FileName
                         Dim i As Integer = 0

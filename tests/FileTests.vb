@@ -29,4 +29,12 @@ Public Class FileTests
         File.Delete(path)
     End Sub
 
+    <Fact>
+    Public Sub LoadOffersTheFileNameThatSaveOffers()
+        Using form = OpenWindow()
+            Choose(form, "File")
+            Assert.Equal(ClickAnsweringDialog(form, "SavePDir"), ClickAnsweringDialog(form, "LoadPDir"))
+        End Using
+    End Sub
+
 End Class

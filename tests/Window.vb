@@ -23,22 +23,28 @@ Public Module Window
         CType(form.Controls(button), Button).PerformClick()
     End Sub
 
-    ' Clicks a button whose handler opens a file dialog, then types the path in the dialog's
-    ' file name box and presses its Open or Save button.
-    Public Sub ClickAnsweringDialog(form As Form, button As String, path As String)
+    ' Clicks a button whose handler opens a file dialog, then types the path in the dialog's file
+    ' name box and presses its Open or Save button, or without a path presses Cancel. Returns the
+    ' name that the box offered.
+    Public Function ClickAnsweringDialog(form As Form, button As String, Optional path As String = Nothing) As String
+        Dim offered As String = Nothing
         Using answer As New Timer With {.Interval = 200}
             AddHandler answer.Tick,
                 Sub()
                     Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f IsNot form)
                     If dialog Is Nothing Then Return
                     answer.Stop()
-                    dialog.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                    Dim nameBox = dialog.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                    offered = nameBox.Text
+                    If path Is Nothing Then dialog.CancelButton.PerformClick() : Return
+                    nameBox.Text = path
                     dialog.AcceptButton.PerformClick()
                 End Sub
             answer.Start()
             Click(form, button)
         End Using
-    End Sub
+        Return offered
+    End Function
 
     ' Each row of the grid as Name|Number|Tone.
     Public Function Rows(form As Form) As String()
