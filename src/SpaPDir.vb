@@ -41,19 +41,23 @@ Public Class SpaPDir
                         FilePath = .FileName
                         Dim i As Integer = 0
                         Dim PDirFile As StreamReader = IO.File.OpenText(FilePath)
-                        While (PDirFile.EndOfStream = False)
-                            PDirLine = PDirFile.ReadLine
-                            ' Each line holds Name, Number and Tone separated by tabs, the layout
-                            ' SaveGridDataToFile writes. Column 0 stays empty because a file
-                            ' carries no field names.
-                            PDirDetails = Split(PDirLine, Chr(9))
-                            If UBound(PDirDetails) >= 0 Then CellArray(i, 1) = PDirDetails(0)
-                            If UBound(PDirDetails) >= 1 Then CellArray(i, 2) = PDirDetails(1)
-                            ' The tone is read only when the line has exactly three fields.
-                            If UBound(PDirDetails) = 2 Then CellArray(i, 3) = PDirDetails(2)
-                            i = i + 1
-                        End While
-                        PDirFile.Close()
+                        Try
+                            ' Lines past the 100th have no row to go to and are not read.
+                            While (PDirFile.EndOfStream = False) And i <= UBound(CellArray)
+                                PDirLine = PDirFile.ReadLine
+                                ' Each line holds Name, Number and Tone separated by tabs, the layout
+                                ' SaveGridDataToFile writes. Column 0 stays empty because a file
+                                ' carries no field names.
+                                PDirDetails = Split(PDirLine, Chr(9))
+                                If UBound(PDirDetails) >= 0 Then CellArray(i, 1) = PDirDetails(0)
+                                If UBound(PDirDetails) >= 1 Then CellArray(i, 2) = PDirDetails(1)
+                                ' The tone is read only when the line has exactly three fields.
+                                If UBound(PDirDetails) = 2 Then CellArray(i, 3) = PDirDetails(2)
+                                i = i + 1
+                            End While
+                        Finally
+                            PDirFile.Close()
+                        End Try
                         PopulateCurrentDir(CellArray)
                     End If
                 End With
@@ -114,7 +118,7 @@ Public Class SpaPDir
         Dim line As String = ""
         Dim i As Integer = 0
         line = read.ReadLine() ' read first line of data
-        While read.EndOfStream <> True ' do while not EOF
+        While line IsNot Nothing ' do while a line was read
             ' Lines lacking "name" or "value" become "", whose split yields one empty element, so
             ' the test below skips them. Kept lines are split on double quotes.
             PhoneNameArray = Split(ReturnOnlyIfFound(ReturnOnlyIfFound(line, "name"), "value"), Chr(34))
@@ -141,6 +145,8 @@ Public Class SpaPDir
             End If
             line = read.ReadLine() ' read next line of data
         End While
+        read.Close()
+        PDirData.Dispose()
         UpdateStatus("Collected personal directory and cells") ' Set status
         Return Cells
     End Function
@@ -163,10 +169,10 @@ Public Class SpaPDir
         For i = 0 To UBound(CellContents)
             If Trim(pdirgrid.Item(0, i).Value) <> "" Then
                 If PostData <> "" Then PostData &= "&"
-                ' %3D is an encoded "=", so the phone receives n=Name;p=Number;r=Tone. Spaces in
-                ' the name become "+".
-                PostData = PostData & CellContents(i, 0) & "=" & "n%3D" & Replace(pdirgrid.Item(0, i).Value, " ", "+") & ";" & "p%3D" & pdirgrid.Item(1, i).Value
-                If pdirgrid.Item(2, i).Value <> Nothing Then PostData = PostData & ";" & "r%3D" & pdirgrid.Item(2, i).Value
+                ' %3D is an encoded "=", so the phone receives n=Name;p=Number;r=Tone. Name, number
+                ' and tone are URL-encoded, so spaces become "+" and "&", "=" or "+" arrive as typed.
+                PostData = PostData & CellContents(i, 0) & "=" & "n%3D" & WebUtility.UrlEncode(pdirgrid.Item(0, i).Value) & ";" & "p%3D" & WebUtility.UrlEncode(pdirgrid.Item(1, i).Value)
+                If pdirgrid.Item(2, i).Value <> Nothing Then PostData = PostData & ";" & "r%3D" & WebUtility.UrlEncode(pdirgrid.Item(2, i).Value)
             Else
                 If PostData <> "" Then PostData &= "&"
                 PostData = PostData & CellContents(i, 0) & "="
@@ -176,7 +182,7 @@ Public Class SpaPDir
             Dim request As WebRequest = HttpWebRequest.Create("http://" & SpaIPAddress.Text & "/pdir.spa")
             request.Method = "POST"
             Dim byteArray As Byte() = UTF8Encoding.UTF8.GetBytes(PostData)
-            request.ContentType = "Content-Type=application/x-www-form-urlencoded"
+            request.ContentType = "application/x-www-form-urlencoded"
             request.ContentLength = byteArray.Length
             Dim dataStream As Stream = request.GetRequestStream()
             dataStream.Write(byteArray, 0, byteArray.Length)

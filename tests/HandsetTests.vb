@@ -19,6 +19,7 @@ Public Class HandsetTests
                 grid.Item(0, 0).Value = "Ann Lee" : grid.Item(1, 0).Value = "101" : grid.Item(2, 0).Value = "3"
                 grid.Item(1, 1).Value = "555"
                 grid.Item(0, 2).Value = "Bob" : grid.Item(1, 2).Value = "102"
+                grid.Item(0, 3).Value = "Tom & Jerry=1+1" : grid.Item(1, 3).Value = "+442071234567"
                 grid.Item(0, 99).Value = "Zed" : grid.Item(1, 99).Value = "199"
                 Choose(form, "Handset", address)
                 Click(form, "SavePDir")
@@ -28,7 +29,7 @@ Public Class HandsetTests
                 Choose(form, "Handset", address)
                 Click(form, "LoadPDir")
                 Assert.Equal("Attempting to communicate with SPA 942" & vbCrLf & "Collected personal directory and cells" & vbCrLf, form.Controls("TextBox1").Text)
-                Assert.Equal({"Ann Lee|101|3", "||", "Bob|102|", "||"}, Rows(form).Take(4))
+                Assert.Equal({"Ann Lee|101|3", "||", "Bob|102|", "Tom & Jerry=1+1|+442071234567|"}, Rows(form).Take(4))
                 Assert.Equal("Zed|199|", Rows(form)(99))
             End Using
         End Using
