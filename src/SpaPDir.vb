@@ -19,7 +19,7 @@ Public Class SpaPDir
         Next
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadPDir.Click
+    Private Sub LoadPDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadPDir.Click
         ' Status output starts fresh for each load.
         TextBox1.Text = ""
         Select Case pdirsource.SelectedItem.ToString
@@ -66,7 +66,7 @@ Public Class SpaPDir
 
     ''' <summary>
     ''' Clears all 100 rows first so entries absent from the new source don't remain. Relies on the
-    ''' 100 rows added in Form1_Load. Source rows with an empty name stay blank.
+    ''' 100 rows added in SpaPDir_Load. Source rows with an empty name stay blank.
     ''' </summary>
     Public Sub PopulateCurrentDir(ByVal CellsCollection)
         For x = 0 To 99
@@ -203,7 +203,7 @@ Public Class SpaPDir
 
     End Function
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub SpaPDir_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Rows must exist before numbering and before any load fills them by index.
         pdirgrid.Rows.Add(100) ' Add 100 rows to grid for Personal Directory
         ' Selecting an item here keeps SelectedItem from being Nothing in the click handlers.
