@@ -27,7 +27,7 @@ Partial Class SpaPDir
         Dim DataGridViewCellStyle15 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SpaPDir))
         Me.LoadPDir = New System.Windows.Forms.Button
-        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.StatusText = New System.Windows.Forms.TextBox
         Me.pdirgrid = New System.Windows.Forms.DataGridView
         Me.SpaIPAddress = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label
@@ -52,15 +52,15 @@ Partial Class SpaPDir
         Me.LoadPDir.Text = "Load Personal Directory"
         Me.LoadPDir.UseVisualStyleBackColor = True
         '
-        'TextBox1
+        'StatusText
         '
-        Me.TextBox1.Location = New System.Drawing.Point(258, 537)
-        Me.TextBox1.Margin = New System.Windows.Forms.Padding(2)
-        Me.TextBox1.Multiline = True
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.TextBox1.Size = New System.Drawing.Size(655, 127)
-        Me.TextBox1.TabIndex = 1
+        Me.StatusText.Location = New System.Drawing.Point(258, 537)
+        Me.StatusText.Margin = New System.Windows.Forms.Padding(2)
+        Me.StatusText.Multiline = True
+        Me.StatusText.Name = "StatusText"
+        Me.StatusText.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.StatusText.Size = New System.Drawing.Size(655, 127)
+        Me.StatusText.TabIndex = 1
         '
         'pdirgrid
         '
@@ -190,7 +190,7 @@ Partial Class SpaPDir
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.SpaIPAddress)
         Me.Controls.Add(Me.pdirgrid)
-        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.StatusText)
         Me.Controls.Add(Me.LoadPDir)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -204,7 +204,7 @@ Partial Class SpaPDir
 
     End Sub
     Friend WithEvents LoadPDir As System.Windows.Forms.Button
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents StatusText As System.Windows.Forms.TextBox
     Friend WithEvents pdirgrid As System.Windows.Forms.DataGridView
     Friend WithEvents SpaIPAddress As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label

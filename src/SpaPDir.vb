@@ -21,7 +21,7 @@ Public Class SpaPDir
 
     Private Sub LoadPDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadPDir.Click
         ' Status output starts fresh for each load.
-        TextBox1.Text = ""
+        StatusText.Text = ""
         Select Case pdirsource.SelectedItem.ToString
             Case "Handset"
                 Dim CellArray(99, 3) As String
@@ -95,7 +95,7 @@ Public Class SpaPDir
     End Function
 
     Public Sub UpdateStatus(ByVal message As String)
-        TextBox1.AppendText(message & vbCrLf)
+        StatusText.AppendText(message & vbCrLf)
     End Sub
 
     Public Function GetPageCells(ByVal URL As String)
@@ -212,7 +212,7 @@ Public Class SpaPDir
     End Sub
 
     Private Sub SavePDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SavePDir.Click
-        TextBox1.Text = ""
+        StatusText.Text = ""
         Select Case pdirsource.SelectedItem.ToString
             Case "Handset"
                 Dim CellArray(99, 3) As String

@@ -23,12 +23,12 @@ Public Class HandsetTests
                 grid.Item(0, 99).Value = "Zed" : grid.Item(1, 99).Value = "199"
                 Choose(form, "Handset", address)
                 Click(form, "SavePDir")
-                Assert.Contains("Submitting Personal Directory" & vbCrLf & "OK" & vbCrLf, form.Controls("TextBox1").Text)
+                Assert.Contains("Submitting Personal Directory" & vbCrLf & "OK" & vbCrLf, form.Controls("StatusText").Text)
             End Using
             Using form = OpenWindow()
                 Choose(form, "Handset", address)
                 Click(form, "LoadPDir")
-                Assert.Equal("Attempting to communicate with SPA 942" & vbCrLf & "Collected personal directory and cells" & vbCrLf, form.Controls("TextBox1").Text)
+                Assert.Equal("Attempting to communicate with SPA 942" & vbCrLf & "Collected personal directory and cells" & vbCrLf, form.Controls("StatusText").Text)
                 Assert.Equal({"Ann Lee|101|3", "||", "Bob|102|", "Tom & Jerry=1+1|+442071234567|"}, Rows(form).Take(4))
                 Assert.Equal("Zed|199|", Rows(form)(99))
             End Using
@@ -41,7 +41,7 @@ Public Class HandsetTests
             Window.Grid(form).Item(0, 0).Value = "Old"
             Choose(form, "Handset", "127.0.0.1:" & FreePort())
             Click(form, "LoadPDir")
-            Dim status = form.Controls("TextBox1").Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            Dim status = form.Controls("StatusText").Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
             Assert.Equal(2, status.Length)
             Assert.Equal("Attempting to communicate with SPA 942", status(0))
             Assert.All(Rows(form), Sub(row) Assert.Equal("||", row))
