@@ -48,7 +48,7 @@ Public Class SpaPDir
                                 ' Each line holds Name, Number and Tone separated by tabs, the layout
                                 ' SaveGridDataToFile writes. Column 0 stays empty because a file
                                 ' carries no field names.
-                                PDirDetails = Split(PDirLine, Chr(9))
+                                PDirDetails = Split(PDirLine, vbTab)
                                 If UBound(PDirDetails) >= 0 Then CellArray(i, 1) = PDirDetails(0)
                                 If UBound(PDirDetails) >= 1 Then CellArray(i, 2) = PDirDetails(1)
                                 ' The tone is read only when the line has exactly three fields.
@@ -121,7 +121,7 @@ Public Class SpaPDir
         While line IsNot Nothing ' do while a line was read
             ' Lines lacking "name" or "value" become "", whose split yields one empty element, so
             ' the test below skips them. Kept lines are split on double quotes.
-            PhoneNameArray = Split(ReturnOnlyIfFound(ReturnOnlyIfFound(line, "name"), "value"), Chr(34))
+            PhoneNameArray = Split(ReturnOnlyIfFound(ReturnOnlyIfFound(line, "name"), "value"), ControlChars.Quote)
             If PhoneNameArray(0) <> "" Then
                 ' Each matching line carries two entries: quoted pieces 5 and 7 are the first
                 ' field name and its value, 13 and 15 the second.
@@ -243,7 +243,7 @@ Public Class SpaPDir
                     For r = 0 To pdirgrid.Rows.Count - 1
                         ' Only rows with a number are written.
                         If pdirgrid.Item(1, r).Value <> "" And pdirgrid.Item(1, r).Value <> Nothing Then
-                            PDirFile.WriteLine(pdirgrid.Item(0, r).Value & Chr(9) & pdirgrid.Item(1, r).Value & Chr(9) & pdirgrid.Item(2, r).Value)
+                            PDirFile.WriteLine(pdirgrid.Item(0, r).Value & vbTab & pdirgrid.Item(1, r).Value & vbTab & pdirgrid.Item(2, r).Value)
                         End If
                     Next
                 Catch exc As Exception
