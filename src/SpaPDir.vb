@@ -89,9 +89,8 @@ Public Class SpaPDir
         ' ValueStart is 2 and Substring(2, 3) gives "123". Without "=", InStr gives 0 and the
         ' whole text comes back.
         ValueStart = InStr(DetailContent, "=")
-        ValueEnd = DetailContent.ToString.Length
-        Dim Detail = DetailContent.Substring(ValueStart, ValueEnd - ValueStart)
-        Return Detail
+        ValueEnd = DetailContent.Length
+        Return DetailContent.Substring(ValueStart, ValueEnd - ValueStart)
     End Function
 
     Public Sub UpdateStatus(ByVal message As String)
@@ -108,7 +107,7 @@ Public Class SpaPDir
         Try
             data = PDirData.OpenRead(URL) ' Attempt to open web page
         Catch ex As Exception ' If unable to open web page, show error and exit
-            UpdateStatus(ex.Message.ToString)
+            UpdateStatus(ex.Message)
             ' On failure every cell is left empty, so callers still get a 100 by 4 array.
             Return Cells
         End Try
@@ -198,7 +197,7 @@ Public Class SpaPDir
             dataStream.Close()
             response.Close()
         Catch ex As Exception
-            UpdateStatus(ex.Message.ToString)
+            UpdateStatus(ex.Message)
         End Try
 
     End Function
@@ -235,10 +234,7 @@ Public Class SpaPDir
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 FilePath = .FileName
                 Dim PDirFile As StreamWriter = IO.File.CreateText(FilePath)
-                Dim i, r As Integer
-                Dim SaveLine As String = ""
-                i = 0
-                r = 0
+                Dim r As Integer
                 Try
                     For r = 0 To pdirgrid.Rows.Count - 1
                         ' Only rows with a number are written.
